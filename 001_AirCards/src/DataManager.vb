@@ -33,7 +33,7 @@ Public Class DataManager
         Get
             If m_DataHeader Is Nothing Then
                 ' Loaded once and cached for the life of the process.
-                m_DataHeader = DeSerializeObject(LoadData(DataInfoTableName), GetType(List(Of DAL.DataInfo)))
+                m_DataHeader = DeSerializeObject(LoadData(DataInfoTableName), GetType(DAL.DataInfo))
             End If
             Return m_DataHeader
         End Get

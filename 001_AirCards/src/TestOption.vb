@@ -70,6 +70,7 @@ End Enum
 
 Public Enum Messages As Integer
     TooMuchQuestions = 1
+    ShowingZeroCardsAfterDeckReset
 End Enum
 
 Public Enum FilterMode As Byte

@@ -43,7 +43,7 @@ Public Class SelectStudyCatControl
         Me.SuspendLayout()
         Try
             ' Image 0 of the parent's list marks the unlocked state and image 1 any other state.
-            If LicenseManager.Registered = LicenseManager.RegisteredMode.Unlocked Then
+            If LicenseManager.Registered = LicenseManager.RegisteredMode.Registered Then
                 picUnlock.Image = parentForm.ilRegStatus.Images(0)
             Else
                 picUnlock.Image = parentForm.ilRegStatus.Images(1)
@@ -106,7 +106,7 @@ Public Class SelectStudyCatControl
     Private Sub picUnlock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picUnlock.Click
         ' The status is read again after the unlock form, because it may have changed there.
         UnlockForm.ShowUnlockForm()
-        If LicenseManager.Registered = LicenseManager.RegisteredMode.Unlocked Then
+        If LicenseManager.Registered = LicenseManager.RegisteredMode.Registered Then
             picUnlock.Image = parentForm.ilRegStatus.Images(0)
         Else
             picUnlock.Image = parentForm.ilRegStatus.Images(1)

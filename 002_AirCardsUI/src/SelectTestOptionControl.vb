@@ -18,13 +18,13 @@ Public Class SelectTestOptionControl
         ' Any state other than cycle is stored as OneTime, including when neither button is
         ' checked.
         If Me.rbSC_cycle.Checked Then
-            StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.Cyclical
+            StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.Cycle
         Else
-            StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.OneTime
+            StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.ShowOnce
         End If
 
         If Me.rbFS_byTime.Checked Then
-            StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.ByTime
+            StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.AfterTime
             ' The time is stored only in this mode, so other modes keep the earlier value. The
             ' text is digits only because of the TextChanged filter.
             StateManager.PrepareState.TestOpt.ShowFlipSideTime = Me.ddlFS_time.Text
@@ -34,12 +34,12 @@ Public Class SelectTestOptionControl
             StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.Instantly
         End If
 
-        StateManager.PrepareState.TestOpt.CardFilter = IIf(Me.cbFlaggedOnly.Checked, FilterMode.FlaggedOnly, FilterMode.AllCards)
+        StateManager.PrepareState.TestOpt.CardFilter = IIf(Me.cbFlaggedOnly.Checked, FilterMode.Tagged, FilterMode.None)
         StateManager.PrepareState.TestOpt.IsShuffle = Me.cbSC_shuffle.Checked
 
         ' Test data is loaded here only when this message type is suppressed and the app is
         ' unlocked.
-        If Config.SuppressedMessages(MessageTypeIDs.ShowingZeroCardsAfterDeckReset) AndAlso LicenseManager.Registered = LicenseManager.RegisteredMode.Unlocked Then
+        If Config.SuppressedMessages(Messages.ShowingZeroCardsAfterDeckReset) AndAlso LicenseManager.Registered = LicenseManager.RegisteredMode.Registered Then
             Try
                 ' The Finally block restores the cursor even when loading throws.
                 Cursor.Current = Cursors.WaitCursor
@@ -58,7 +58,7 @@ Public Class SelectTestOptionControl
         ' With no saved options, the designer defaults stay in place.
         If Not StateManager.PrepareState.TestOpt Is Nothing Then
             Select Case StateManager.PrepareState.TestOpt.ShowFlipSide
-                Case ShowFlipSideOptions.ByTime
+                Case ShowFlipSideOptions.AfterTime
                     Me.rbFS_byTime.Checked = True
                     Me.ddlFS_time.Enabled = True
                 Case ShowFlipSideOptions.ByClick
@@ -68,14 +68,14 @@ Public Class SelectTestOptionControl
             End Select
 
             Select Case StateManager.PrepareState.TestOpt.StopShow
-                Case StopShowOptions.Cyclical
+                Case StopShowOptions.Cycle
                     Me.rbSC_cycle.Checked = True
-                Case StopShowOptions.OneTime
+                Case StopShowOptions.ShowOnce
                     Me.rbSC_once.Checked = True
             End Select
 
             Select Case StateManager.PrepareState.TestOpt.CardFilter
-                Case FilterMode.FlaggedOnly
+                Case FilterMode.Tagged
                     Me.cbFlaggedOnly.Checked = True
             End Select
 

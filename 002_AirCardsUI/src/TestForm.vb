@@ -98,7 +98,7 @@ Public Class TestForm
             currentIdx = 0
             IsTestFinished = False
             ' The timer exists only in Timed mode, and ShowAnswer relies on it there.
-            If StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.Timed AndAlso objTimer Is Nothing Then
+            If StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.AfterTime AndAlso objTimer Is Nothing Then
 
                 objTimer = New Timer()
             End If
@@ -127,7 +127,7 @@ Public Class TestForm
     End Sub
     Private Sub myResumeLayout()
         ' In OnClick mode, the answer stays hidden until tapped.
-        If StateManager.PrepareState.TestOpt.ShowFlipSide <> ShowFlipSideOptions.OnClick Then
+        If StateManager.PrepareState.TestOpt.ShowFlipSide <> ShowFlipSideOptions.ByClick Then
             proxyWBAnswer.Visible = True
         End If
         Me.ResumeLayout()
@@ -329,7 +329,7 @@ Public Class TestForm
 
         If Not show Then
             Select Case StateManager.PrepareState.TestOpt.ShowFlipSide
-                Case ShowFlipSideOptions.Timed
+                Case ShowFlipSideOptions.AfterTime
                     timerTimePassed = 0
                     ' Ticks come every 200 ms, so the countdown text changes within about 0.2 s of
                     ' each whole second.
@@ -340,10 +340,10 @@ Public Class TestForm
                     proxyWBAnswer.Visible = False
                     proxyLAnswer.Visible = True
                     objTimer.Enabled = True
-                Case ShowFlipSideOptions.OnClick
+                Case ShowFlipSideOptions.ByClick
                     proxyWBAnswer.Visible = False
                     proxyLAnswer.Visible = True
-                Case ShowFlipSideOptions.None
+                Case ShowFlipSideOptions.Instantly
                     proxyWBAnswer.Visible = True
                     proxyLAnswer.Visible = False
             End Select
@@ -439,7 +439,7 @@ Public Class TestForm
     Private Sub panAnswer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pQuestion.Click, panAnswer.Click
 
         ' In OnClick mode, a tap on either pane reveals the answer. Other modes ignore taps.
-        If StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.OnClick Then
+        If StateManager.PrepareState.TestOpt.ShowFlipSide = ShowFlipSideOptions.ByClick Then
             proxyLAnswer.Visible = False
             proxyWBAnswer.Visible = True
         End If
