@@ -411,7 +411,7 @@ Public Class TestForm
         Try
             ' The check uses QuestionList.Count, which equals the length of the order list.
             If index >= 0 And index < StateManager.TestState.QuestionList.Count Then
-                currentIdx = index
+                currentIdx = proxyQList.IndexOf(index)
                 ShowTest()
             End If
         Catch ex As Exception
