@@ -15,7 +15,7 @@ Friend Class Dialogs
     Private ReadOnly onForm As Action(Of Form)
     Private ReadOnly timer As New Timer With {.Interval = 50}
     Private ReadOnly seen As New HashSet(Of Form)
-    Private ReadOnly deadline As Date = Date.Now.AddSeconds(60)
+    Private ReadOnly deadline As Date = Date.Now.AddSeconds(20)
     Private failure As Exception
     Private lastTop As Form
 
@@ -113,10 +113,18 @@ Friend Module Fresh
         Return folder
     End Function
 
-    ''' <summary>Opens the sample bank from a fresh start, as MainForm.LoadDataFile does.</summary>
+    ''' <summary>Opens the sample bank from a fresh start.</summary>
     Public Function OpenSample() As MainForm
+        Return Open(Path.Combine(Start("Sample"), "Sample.ACD"))
+    End Function
+
+    ''' <summary>Opens a bank as the main window does.</summary>
+    Public Function Open(ByVal bank As String) As MainForm
         Dim main As New MainForm
-        Assert.True(main.LoadDataFile(Path.Combine(Start("Sample"), "Sample.ACD")))
+        Using d As New Dialogs()
+            Assert.True(main.LoadDataFile(bank))
+            Assert.Empty(d.Messages)
+        End Using
         Return main
     End Function
 

@@ -95,8 +95,7 @@ Public Class WizardTests
     Public Sub UnknownLicenceShowsTheUnregisteredWarningWhoseNextLoadsTheCards()
         Dim bank As String = Path.Combine(Fresh.Start("Blank"), "Blank.ACD")
         Fresh.EditEntry(bank, "DataInfo", Function(x) Text.RegularExpressions.Regex.Replace(x, "(<ConstName>PPCHASH</ConstName>\s*<ConstValue>)\w+", "$1 "))
-        Dim main As New MainForm
-        Assert.True(main.LoadDataFile(bank))
+        Dim main As MainForm = Fresh.Open(bank)
         Assert.Equal(LicenseManager.RegisteredMode.Unknown, LicenseManager.Registered)
         Dim cards As Integer = -1
         Using d As New Dialogs(Sub(f)
