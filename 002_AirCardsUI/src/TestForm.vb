@@ -116,6 +116,7 @@ Public Class TestForm
     Private Sub disableAnswerTimer()
         If objTimer IsNot Nothing Then
             objTimer.Enabled = False
+            RemoveHandler objTimer.Tick, AddressOf ShowTimedAnswer
 
         End If
     End Sub

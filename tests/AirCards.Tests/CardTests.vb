@@ -75,10 +75,13 @@ Public Class CardTests
     Public Sub AfterTimeCountsDownThenShowsTheAnswer()
         Study(Sub(opt)
                   opt.ShowFlipSide = ShowFlipSideOptions.AfterTime
-                  opt.ShowFlipSideTime = 1
+                  opt.ShowFlipSideTime = 2
               End Sub,
               Sub(cards)
-                  Assert.Equal("Wait for 1 seconds", cards.l_bottomNotify.Text)
+                  Assert.Equal("Wait for 2 seconds", cards.l_bottomNotify.Text)
+                  ' Leaving a card during its countdown starts the next card's from the top.
+                  Dialogs.Click(cards.b3_right)
+                  Dialogs.Pump(1300)
                   Assert.False(cards.wbAnswer.Visible)
                   Dialogs.Pump(1800)
                   Assert.True(cards.wbAnswer.Visible)
