@@ -15,19 +15,16 @@ Namespace OpenNETCF.Diagnostics
     End Enum
 
     ''' <summary>
-    ''' Writes each entry to the XML file "{logName}.xml" beside the program.
+    ''' Appends each entry, as one XML element a line, to the file "{logName}.xml" beside the
+    ''' program.
     ''' </summary>
     Public Class EventLog
         Private ReadOnly fileName As String
-        Private ReadOnly doc As New XmlDocument
+        Private ReadOnly source As String
 
         Public Sub New(ByVal logName As String, ByVal source As String, ByVal writerType As EventLogWriterType)
             fileName = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, logName & ".xml")
-            Dim root As XmlElement = doc.CreateElement("Log")
-            root.SetAttribute("Name", logName)
-            root.SetAttribute("Source", source)
-            doc.AppendChild(root)
-            doc.Save(fileName)
+            Me.source = source
         End Sub
 
         Public Sub WriteEntry(ByVal message As String, ByVal category As String)
@@ -35,13 +32,18 @@ Namespace OpenNETCF.Diagnostics
         End Sub
 
         Public Sub WriteEntry(ByVal message As String, ByVal category As String, ByVal type As EventLogEntryType)
-            Dim entry As XmlElement = doc.CreateElement("Entry")
-            entry.SetAttribute("Time", Date.Now.ToString("o"))
-            entry.SetAttribute("Type", type.ToString())
-            entry.SetAttribute("Category", category)
-            entry.InnerText = message
-            doc.DocumentElement.AppendChild(entry)
-            doc.Save(fileName)
+            Dim settings As New XmlWriterSettings With {.ConformanceLevel = ConformanceLevel.Fragment}
+            Using file As New StreamWriter(fileName, True), writer As XmlWriter = XmlWriter.Create(file, settings)
+                writer.WriteStartElement("Entry")
+                writer.WriteAttributeString("Time", Date.Now.ToString("o"))
+                writer.WriteAttributeString("Source", source)
+                writer.WriteAttributeString("Type", type.ToString())
+                writer.WriteAttributeString("Category", category)
+                writer.WriteString(message)
+                writer.WriteEndElement()
+                writer.Flush()
+                file.WriteLine()
+            End Using
         End Sub
     End Class
 

@@ -12,7 +12,7 @@ Module StartupModule
     Public formText As String = "AirCards"
 
     Public Function Main(ByVal CmdArgs() As String) As Integer
-        isDebug = True
+        CommonFunctions.isDebug = True
 
         Try
 

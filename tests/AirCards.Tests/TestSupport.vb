@@ -93,6 +93,8 @@ Friend Module Fresh
     Public ReadOnly SampleBank As String = Path.Combine(BinFolder, "Sample.ACD")
 
     Public Function Start(ParamArray ByVal bankNames() As String) As String
+        ' As StartupModule.Main does, before anything logs.
+        CommonFunctions.isDebug = True
         DataManager.Close()
         SetShared(GetType(DataManager), "m_zipfile", Nothing)
         SetShared(GetType(DataManager), "m_DataHeader", Nothing)
