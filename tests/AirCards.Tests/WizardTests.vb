@@ -62,30 +62,36 @@ Public Class WizardTests
         Assert.Equal("15", shown.ddlFS_time.Text)
     End Sub
 
-    <Fact>
-    Public Sub LargeSelectionWarnsAndDontShowAgainSuppressesIt()
-        Dim main As MainForm = Fresh.OpenSample()
+    ''' <summary>Runs the wizard from Start; returns the number of cards that the card form shows.</summary>
+    Private Shared Function RunWizard(ByVal main As MainForm, ByVal steps As Action(Of PrepareTestForm)) As Integer
         Dim cards As Integer = -1
         Using d As New Dialogs(Sub(f)
                                    If TypeOf f Is TestForm Then
                                        cards = StateManager.TestState.QuestionList.Count
                                        f.Close()
-                                       Return
+                                   Else
+                                       steps(DirectCast(f, PrepareTestForm))
                                    End If
-                                   Dim wizard As PrepareTestForm = DirectCast(f, PrepareTestForm)
-                                   For Each box As CheckBox In DirectCast(Dialogs.CurrentStep(wizard), SelectStudyCatControl).panelCatList.Controls
-                                       box.Checked = True
-                                   Next
-                                   Dialogs.Click(wizard.b3_right)
-                                   Dialogs.Click(wizard.b3_right)
-                                   Dim warning As QuestionNumberWarningControl = DirectCast(Dialogs.CurrentStep(wizard), QuestionNumberWarningControl)
-                                   warning.cbDontShow.Checked = True
-                                   Dialogs.Click(wizard.b3_right)
                                End Sub)
             d.MessageAnswer = DialogResult.Yes
             Dialogs.Click(main.b3_Start)
             d.Check()
         End Using
+        Return cards
+    End Function
+
+    <Fact>
+    Public Sub LargeSelectionWarnsAndDontShowAgainSuppressesIt()
+        Dim main As MainForm = Fresh.OpenSample()
+        Dim cards As Integer = RunWizard(main, Sub(wizard)
+                                                   For Each box As CheckBox In DirectCast(Dialogs.CurrentStep(wizard), SelectStudyCatControl).panelCatList.Controls
+                                                       box.Checked = True
+                                                   Next
+                                                   Dialogs.Click(wizard.b3_right)
+                                                   Dialogs.Click(wizard.b3_right)
+                                                   DirectCast(Dialogs.CurrentStep(wizard), QuestionNumberWarningControl).cbDontShow.Checked = True
+                                                   Dialogs.Click(wizard.b3_right)
+                                               End Sub)
         Assert.Equal(5, cards)
         Assert.True(Config.SuppressedMessages(Messages.TooMuchQuestions))
         Assert.Contains(Messages.TooMuchQuestions, StateManager.PrepareState.TestOpt.SuppressedMessagesList)
@@ -97,27 +103,16 @@ Public Class WizardTests
         Fresh.EditEntry(bank, "DataInfo", Function(x) Text.RegularExpressions.Regex.Replace(x, "(<ConstName>PPCHASH</ConstName>\s*<ConstValue>)\w+", "$1 "))
         Dim main As MainForm = Fresh.Open(bank)
         Assert.Equal(LicenseManager.RegisteredMode.Unknown, LicenseManager.Registered)
-        Dim cards As Integer = -1
-        Using d As New Dialogs(Sub(f)
-                                   If TypeOf f Is TestForm Then
-                                       cards = StateManager.TestState.QuestionList.Count
-                                       f.Close()
-                                       Return
-                                   End If
-                                   Dim wizard As PrepareTestForm = DirectCast(f, PrepareTestForm)
-                                   DirectCast(DirectCast(Dialogs.CurrentStep(wizard), SelectStudyCatControl).panelCatList.Controls(0), CheckBox).Checked = True
-                                   Dialogs.Click(wizard.b3_right)
-                                   Dialogs.Click(wizard.b3_right)
-                                   Assert.IsType(Of UnregWarningControl)(Dialogs.CurrentStep(wizard))
-                                   Dialogs.Click(wizard.b3_left)
-                                   Assert.IsType(Of SelectTestOptionControl)(Dialogs.CurrentStep(wizard))
-                                   Dialogs.Click(wizard.b3_right)
-                                   Dialogs.Click(wizard.b3_right)
-                               End Sub)
-            d.MessageAnswer = DialogResult.Yes
-            Dialogs.Click(main.b3_Start)
-            d.Check()
-        End Using
+        Dim cards As Integer = RunWizard(main, Sub(wizard)
+                                                   DirectCast(DirectCast(Dialogs.CurrentStep(wizard), SelectStudyCatControl).panelCatList.Controls(0), CheckBox).Checked = True
+                                                   Dialogs.Click(wizard.b3_right)
+                                                   Dialogs.Click(wizard.b3_right)
+                                                   Assert.IsType(Of UnregWarningControl)(Dialogs.CurrentStep(wizard))
+                                                   Dialogs.Click(wizard.b3_left)
+                                                   Assert.IsType(Of SelectTestOptionControl)(Dialogs.CurrentStep(wizard))
+                                                   Dialogs.Click(wizard.b3_right)
+                                                   Dialogs.Click(wizard.b3_right)
+                                               End Sub)
         Assert.Equal(2, cards)
     End Sub
 
