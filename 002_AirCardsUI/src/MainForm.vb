@@ -15,6 +15,7 @@ Public Class MainForm
         End If
         frmTest = New TestForm
         frmTest.ShowDialog()
+        frmTest.Dispose()
     End Sub
 
     Private Sub cmdStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTestName.Click, b3_Start.Click

@@ -68,6 +68,7 @@ Public Class SelectStudyCatControl
                 gr = Me.CreateGraphics
                 ' The width is the measured text plus 30 px, so text measuring 80 gives 110.
                 chBox.Width = CInt(gr.MeasureString(chBox.Text, chBox.Font).Width) + 30
+                gr.Dispose()
                 i += 1
             End While
         Catch ex As Exception

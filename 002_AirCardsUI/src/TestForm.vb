@@ -412,6 +412,7 @@ Public Class TestForm
         Try
             ' The check uses QuestionList.Count, which equals the length of the order list.
             If index >= 0 And index < StateManager.TestState.QuestionList.Count Then
+                disableAnswerTimer()
                 currentIdx = proxyQList.IndexOf(index)
                 ShowTest()
             End If
@@ -424,6 +425,7 @@ Public Class TestForm
         If MessageBox.Show("Are you sure you want to end this session and return to the start screen?", _
                         "Exit", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
             e.Cancel = False
+            disableAnswerTimer()
             ' Options, including the upturn and shuffle settings, are saved only when the user
             ' confirms.
             StartupModule.SaveTestOption(StartupModule.ConfigFilePath)

@@ -68,7 +68,7 @@ Public Class transparentLabel
             Case ContentAlignment.TopCenter
                 g.DrawString(Me.Text, Me.Font, stringBrush, (Me.Width - CInt(size.Width)) \ 2, 1)
         End Select
-        g.Dispose()
+        stringBrush.Dispose()
     End Sub
 
     Sub New()

@@ -79,13 +79,19 @@ Public Class CardTests
               End Sub,
               Sub(cards)
                   Assert.Equal("Wait for 2 seconds", cards.l_bottomNotify.Text)
-                  ' Leaving a card during its countdown starts the next card's from the top.
+                  ' Leaving a card during its countdown, by the arrow or through the list, starts the
+                  ' next card's from the top.
                   Dialogs.Click(cards.b3_right)
+                  Dialogs.Click(cards.b3_Qlist)
                   Dialogs.Pump(1300)
                   Assert.False(cards.wbAnswer.Visible)
                   Dialogs.Pump(1800)
                   Assert.True(cards.wbAnswer.Visible)
                   Assert.False(cards.l_bottomNotify.Visible)
+              End Sub,
+              Sub(list)
+                  list.lstQuestions.Items(2).Selected = True
+                  Dialogs.Raise(list.lstQuestions, "OnItemActivate")
               End Sub)
     End Sub
 
