@@ -4,10 +4,10 @@ Module CommonFunctions
     Public Const FieldDelimeter As String = "|"
     Public Const FieldIdentifier As String = "^"
     ''' <summary>
-    ''' CodeBase of the running assembly, so data, cache and reports paths all sit beside the
-    ''' executable; cache_path starts equal to it.
+    ''' Folder of the running assembly's CodeBase, read as a local path, so data, cache and
+    ''' reports paths all sit beside the executable; cache_path starts equal to it.
     ''' </summary>
-    Public app_path As String = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+    Public app_path As String = IO.Path.GetDirectoryName(New Uri(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).LocalPath)
     Public cache_path As String = app_path
 
     Public reports_path As String = IO.Path.Combine(app_path, "reports")
@@ -167,7 +167,7 @@ Module CommonFunctions
             If finfo.Length > 0 Then
                 Dim fs As Stream
                 Dim textFile As TextReader
-                fs = File.Open(_fileName, FileMode.Open)
+                fs = File.Open(_fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 ' Read as ASCII, so bytes above 127 come back as "?".
                 textFile = New StreamReader(fs, System.Text.Encoding.ASCII)
                 Dim sResults As String
@@ -215,7 +215,7 @@ Module CommonFunctions
             End If
             Dim textFile As TextReader
             ' Uses the reader's default encoding, unlike the ASCII read in LoadDataFile.
-            textFile = New StreamReader(File.Open(_fileName, FileMode.Open))
+            textFile = New StreamReader(File.Open(_fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
             Dim TextLine As String
             sResults = ""
             Do

@@ -14,6 +14,8 @@ Public Class StartTests
                 d.Check()
                 Assert.Equal({"Error : Data file not found."}, d.Messages)
             End Using
+            ' The program's folder, as a path that file calls take.
+            Assert.Equal(Fresh.BinFolder.TrimEnd(Path.DirectorySeparatorChar), CommonFunctions.app_path)
         Finally
             File.Move(away, Fresh.SampleBank)
         End Try
