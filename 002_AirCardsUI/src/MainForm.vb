@@ -1,4 +1,3 @@
-Imports AirCards.BizLayer
 Imports System.IO
 
 Public Class MainForm

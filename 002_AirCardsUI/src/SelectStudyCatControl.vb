@@ -1,5 +1,3 @@
-Imports AirCards.BizLayer
-Imports AirCards.CommonDataPPC
 Imports OpenNETCF.Windows.Forms
 Imports AirCards.DAL
 

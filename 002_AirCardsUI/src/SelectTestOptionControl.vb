@@ -1,5 +1,3 @@
-Imports AirCards.CommonDataPPC
-Imports AirCards.BizLayer
 Imports OpenNETCF.Windows.Forms
 Imports System.Text.RegularExpressions
 

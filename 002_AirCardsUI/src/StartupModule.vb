@@ -4,7 +4,6 @@ Imports AirCards.Config
 Module StartupModule
 
     Public ConfigFilePath As String
-    Public isDebug As Boolean = False
 
     Public Const formTextTemplate = "AirCards {0}"
 
@@ -12,7 +11,7 @@ Module StartupModule
     Public formText As String = "AirCards"
 
     Public Function Main(ByVal CmdArgs() As String) As Integer
-        CommonFunctions.isDebug = True
+        isDebug = True
 
         Try
 

@@ -1,4 +1,3 @@
-Imports AirCards.BizLayer
 Public Class TestForm
     Dim currentIdx As Integer
     Dim IsTestFinished As Boolean
@@ -183,7 +182,7 @@ Public Class TestForm
             ' The order list is built once per form. It holds one QuestionList index per question,
             ' so its count equals QuestionList.Count.
             If proxyQList Is Nothing Then
-                Dim i, j, c, cc As Integer
+                Dim i, c, cc As Integer
                 Dim r As Random
                 Dim cq As List(Of Integer)
                 proxyQList = New List(Of Integer)
