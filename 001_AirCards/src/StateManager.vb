@@ -35,9 +35,9 @@ Public Class StateManager
 
                 If hasTag Then
                     If registered Then
-                        qids.Add(String.Format("c{0}q{1}", chapter.ID, qid))
+                        qids.Add(String.Format(DataManager.ChapterQuestionTableName, chapter.ID, qid))
                     ElseIf ((qid) Mod 20 = 0) Then
-                        qids.Add(String.Format("c{0}q{1}", chapter.ID, qid))
+                        qids.Add(String.Format(DataManager.ChapterQuestionTableName, chapter.ID, qid))
                     End If
                 End If
             Next
@@ -71,9 +71,9 @@ Public Class StateManager
         For Each chapter As DAL.Chapter In PrepareState.TestOpt.SelectChapters
             For Each qid As Integer In chapter.Questions
                 If registered Then
-                    qids.Add(String.Format("c{0}q{1}", chapter.ID, qid))
+                    qids.Add(String.Format(DataManager.ChapterQuestionTableName, chapter.ID, qid))
                 ElseIf ((qid) Mod 20 = 0) Then
-                    qids.Add(String.Format("c{0}q{1}", chapter.ID, qid))
+                    qids.Add(String.Format(DataManager.ChapterQuestionTableName, chapter.ID, qid))
                 End If
             Next
         Next

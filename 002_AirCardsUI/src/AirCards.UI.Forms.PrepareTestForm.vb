@@ -82,16 +82,16 @@ Public Class PrepareTestForm
 
             If state = PrepareState.SelectOpt Then
                 Dim cnt As Integer = GetTotalSelectedQuestions()
-                ' The size warning needs all four conditions: message 1 not suppressed,
-                ' Unregistered, at least 100 questions and more than one chapter.
-                If Not Config.SuppressedMessages(1) AndAlso LicenseManager.Registered = LicenseManager.RegisteredMode.Unregistered AndAlso _
-                        cnt >= 100 AndAlso StateManager.PrepareState.TestOpt.SelectChapters.Count > 1 Then
+                ' The size warning needs all four conditions: TooMuchQuestions not suppressed,
+                ' Unregistered, at least MaxNumberWarning questions and more than one chapter.
+                If Not Config.SuppressedMessages(Messages.TooMuchQuestions) AndAlso LicenseManager.Registered = LicenseManager.RegisteredMode.Unregistered AndAlso _
+                        cnt >= Config.MaxNumberWarning AndAlso StateManager.PrepareState.TestOpt.SelectChapters.Count > 1 Then
                     state = PrepareState.QuestionNumberWarning
                     LoadControl()
                 ElseIf LicenseManager.Registered <> LicenseManager.RegisteredMode.Unregistered Then
                     state = PrepareState.UnregWarn
                     LoadControl()
-                ElseIf Config.SuppressedMessages(1) OrElse cnt < 100 OrElse StateManager.PrepareState.TestOpt.SelectChapters.Count = 1 Then
+                ElseIf Config.SuppressedMessages(Messages.TooMuchQuestions) OrElse cnt < Config.MaxNumberWarning OrElse StateManager.PrepareState.TestOpt.SelectChapters.Count = 1 Then
                     ' Only this branch calls StateManager.LoadTestData before ShowTest.
                     Cursor.Current = Cursors.WaitCursor
                     StateManager.LoadTestData()
@@ -124,10 +124,10 @@ Public Class PrepareTestForm
     End Sub
 
     Private Sub cmdBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b3_left.Click
-        ' Going back from UnregWarn skips the question-count step when message 1 is suppressed or
-        ' the licence is not Unregistered.
+        ' Going back from UnregWarn skips the question-count step when TooMuchQuestions is
+        ' suppressed or the licence is not Unregistered.
         If state = PrepareState.UnregWarn AndAlso _
-                (Config.SuppressedMessages(1) OrElse LicenseManager.Registered <> LicenseManager.RegisteredMode.Unregistered) Then
+                (Config.SuppressedMessages(Messages.TooMuchQuestions) OrElse LicenseManager.Registered <> LicenseManager.RegisteredMode.Unregistered) Then
             state = PrepareState.SelectOpt
             LoadControl()
         ElseIf state <> PrepareState.SelectStudy Then
@@ -148,7 +148,8 @@ Public Class PrepareTestForm
 
     ''' <summary>
     ''' Sums the question counts of the selected chapters. For example, chapters with 40 and 70
-    ''' questions give 110, which meets the 100 threshold in Proceed. An empty selection gives 0.
+    ''' questions give 110, which meets the MaxNumberWarning threshold in Proceed. An empty
+    ''' selection gives 0.
     ''' </summary>
     Private Function GetTotalSelectedQuestions() As Integer
         Dim cnt As Integer = 0

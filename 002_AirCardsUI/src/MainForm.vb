@@ -109,7 +109,7 @@ Public Class MainForm
             Dim dataInfo As DAL.DataInfo = DataManager.DataHeader
             Add2Log("data info: loaded", "SelectDataFileForm")
             LicenseManager.GroupHash = DataManager.DataHeader.GetConstantByName("PPCHASH").ConstValue
-            StartupModule.formText = String.Format("AirCards {0}", DataManager.DataHeader.GetConstantByName("AircraftName").ConstValue)
+            StartupModule.formText = String.Format(StartupModule.formTextTemplate, DataManager.DataHeader.GetConstantByName("AircraftName").ConstValue)
             Add2Log("hash extracted", "SelectDataFileForm")
             Try
                 ' A missing or non-numeric PASSINGPERCENTAGE falls back to 70. A failure on any

@@ -90,8 +90,8 @@ Public Class TestForm
             Me.Text = StartupModule.formText
             InitCardView()
             ' Both panes start blank in their role colours until ShowTest loads the first card.
-            proxyWBQuestion.DocumentText = "<body style='background-color:#FFFFCC'></body>"
-            proxyWBAnswer.DocumentText = "<body style='background-color:#CCFFCC'></body>"
+            proxyWBQuestion.DocumentText = String.Format(questionTemplate, "")
+            proxyWBAnswer.DocumentText = String.Format(answerTemplate, "")
 
 
             currentIdx = 0
@@ -140,8 +140,8 @@ Public Class TestForm
                 ShowTest()
                 SoundHelper.PlayProjector()
             Else
-                ' When StopShow is 0, stepping past either end wraps around.
-                If StateManager.PrepareState.TestOpt.StopShow = 0 Then
+                ' When StopShow is Cycle, stepping past either end wraps around.
+                If StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.Cycle Then
                     currentIdx = 0
                     ShowTest()
                     SoundHelper.PlayProjector()
@@ -162,7 +162,7 @@ Public Class TestForm
                 ShowTest()
                 SoundHelper.PlayProjector()
             Else
-                If StateManager.PrepareState.TestOpt.StopShow = 0 Then
+                If StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.Cycle Then
                     ' Wraps to the last position.
                     currentIdx = proxyQList.Count - 1
                     ShowTest()
@@ -283,9 +283,9 @@ Public Class TestForm
 
         ParseAndPrepare()
 
-        proxyWBQuestion.DocumentText = "<body style='background-color:#FFFFCC'>" & q.QuestionText & "</body>"
+        proxyWBQuestion.DocumentText = String.Format(questionTemplate, q.QuestionText)
 
-        proxyWBAnswer.DocumentText = "<body style='background-color:#CCFFCC'>" & q.Explaination & "</body>"
+        proxyWBAnswer.DocumentText = String.Format(answerTemplate, q.Explaination)
 
 
         ' Passing False lets the flip-side mode decide whether the answer starts hidden.
@@ -293,8 +293,8 @@ Public Class TestForm
 
         proxyWBQuestion.Visible = True
 
-        If StateManager.PrepareState.TestOpt.StopShow = 1 Then
-            ' When StopShow is 1, the arrows are disabled at the ends instead of wrapping.
+        If StateManager.PrepareState.TestOpt.StopShow = StopShowOptions.ShowOnce Then
+            ' When StopShow is ShowOnce, the arrows are disabled at the ends instead of wrapping.
             b3_left.Enabled = currentIdx > 0
             b3_right.Enabled = currentIdx < (proxyQList.Count - 1)
         End If
