@@ -32,9 +32,7 @@ Module CommonFunctions
         ' the loop. And binds tighter than Or, so the test is (digit) Or ":" Or ".". Example:
         ' "12a:3.5b" gives "12:3.5".
         For Each c As Char In s.ToCharArray
-            If c >= "0" And c <= "9" Or c = ":" Or c = "." Then
-                s = s
-            Else
+            If Not (c >= "0" And c <= "9" Or c = ":" Or c = ".") Then
                 s = s.Remove(s.IndexOf(c), 1)
             End If
         Next
@@ -49,9 +47,7 @@ Module CommonFunctions
         Dim s As String
         s = _str
         For Each c As Char In s.ToCharArray
-            If c >= "0" And c <= "9" Then
-                s = s
-            Else
+            If Not (c >= "0" And c <= "9") Then
                 s = s.Remove(s.IndexOf(c), 1)
             End If
         Next
@@ -223,9 +219,7 @@ Module CommonFunctions
                 If Not TextLine Is Nothing Then
                     ' Only lines starting with "^" are dropped; blank lines inside the text are
                     ' kept.
-                    If TextLine.Length > 0 AndAlso TextLine.Substring(0, 1) = FieldIdentifier Then
-                        sResults = sResults
-                    Else
+                    If Not (TextLine.Length > 0 AndAlso TextLine.Substring(0, 1) = FieldIdentifier) Then
                         sResults = sResults & Chr(13) & TextLine
                     End If
                 End If
@@ -251,7 +245,7 @@ Module CommonFunctions
 
     Public Function LogWrite(ByVal section As String, ByVal line As String, ByVal action As String)
         ' Writes only when isDebug; always returns "".
-        debugLog.Add2Log(line & "" & "" & "" + vbTab & ": " & action, section)
+        debugLog.Add2Log(line & vbTab & ": " & action, section)
         Return ""
     End Function
 

@@ -49,8 +49,6 @@ Public Class DataManager
         Dim img As CommonData.Image
         Dim doc As XmlDocument
         Try
-            Dim tmpQNames As New List(Of String)
-            tmpQNames.AddRange(qNameList)
             qList = New List(Of CommonData.Question)
             For Each qTableName As String In qNameList
                 Try

@@ -27,9 +27,6 @@ Public Class QuestionListForm
         Try
             lstQuestions.Items.Clear()
 
-            Dim slt As List(Of CommonData.Answer)
-            slt = StateManager.TestState.SelectAnswerList
-
 
             Dim i As Integer
             For i = 0 To StateManager.TestState.QuestionList.Count - 1

@@ -11,14 +11,14 @@ Public Class PhotoHelper
         Dim p As Double = percent * 1.0 / 100
 
         Try
-            Dim WIDTH As Integer = img.Width
-            Dim HEIGHT As Integer = img.Height
+            Dim srcWidth As Integer = img.Width
+            Dim srcHeight As Integer = img.Height
 
-            Dim W As Integer = CType(WIDTH * p, Integer)
-            Dim H As Integer = CType(HEIGHT * p, Integer)
+            Dim W As Integer = CType(srcWidth * p, Integer)
+            Dim H As Integer = CType(srcHeight * p, Integer)
             Dim b As New Bitmap(W, H)
             gr = Graphics.FromImage(b)
-            gr.DrawImage(img, New Rectangle(0, 0, W, H), New Rectangle(0, 0, WIDTH, HEIGHT), GraphicsUnit.Pixel)
+            gr.DrawImage(img, New Rectangle(0, 0, W, H), New Rectangle(0, 0, srcWidth, srcHeight), GraphicsUnit.Pixel)
 
             ScaleImage = b
         Catch ex As System.Exception
@@ -39,11 +39,9 @@ Public Class PhotoHelper
             Dim srcWidth As Integer = img.Width
             Dim srcHeight As Integer = img.Height
 
-            Dim W As Integer = width
-            Dim H As Integer = height
-            Dim b As New Bitmap(W, H)
+            Dim b As New Bitmap(width, height)
             gr = Graphics.FromImage(b)
-            gr.DrawImage(img, New Rectangle(0, 0, W, H), New Rectangle(0, 0, srcWidth, srcHeight), GraphicsUnit.Pixel)
+            gr.DrawImage(img, New Rectangle(0, 0, width, height), New Rectangle(0, 0, srcWidth, srcHeight), GraphicsUnit.Pixel)
 
             ScaleImage = b
         Catch ex As System.Exception
@@ -85,10 +83,8 @@ Public Class PhotoHelper
     ''' Linear search that returns the first image with a matching ImageID, or Nothing.
     ''' </summary>
     Public Shared Function GetImageFromList(ByVal imgID As Integer) As Image
-        Dim img As Image
-        For Each tmpImg As Image In StateManager.TestState.ImageList
-            If tmpImg.ImageID = imgID Then
-                img = tmpImg
+        For Each img As Image In StateManager.TestState.ImageList
+            If img.ImageID = imgID Then
                 Return img
             End If
         Next

@@ -95,8 +95,7 @@ Public Class MainForm
     End Sub
 
     Public Shared Function AppVersionString() As String
-        Dim ver As Version = System.Reflection.Assembly.GetExecutingAssembly.GetName.Version
-        Return ver.ToString
+        Return System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString
 
     End Function
 

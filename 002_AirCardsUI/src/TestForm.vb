@@ -37,8 +37,8 @@ Public Class TestForm
 
         ' Colours follow the role, not the pane: answer #CCFFCC and question #FFFFCC, matching the
         ' templates.
-        proxyPAnswer.BackColor = Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(204, Byte), Integer))
-        proxyPQuestion.BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(204, Byte), Integer))
+        proxyPAnswer.BackColor = Color.FromArgb(204, 255, 204)
+        proxyPQuestion.BackColor = Color.FromArgb(255, 255, 204)
         proxyLAnswer.BackColor = proxyPAnswer.BackColor
 
         If curQuestion IsNot Nothing Then
