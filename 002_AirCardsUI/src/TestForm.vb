@@ -63,26 +63,26 @@ Public Class TestForm
 
     Private Sub UpturnCardView()
         Dim wbShownQuestion, wbShownAnswer, lShownAnswer, pShownQuestion, pShownAnswer As Boolean
-        Dim tlAnwserText As String
+        Dim lAnswerText As String
         ' The visibility of each role is captured before the swap and reapplied to the controls
         ' that take those roles after it, so a revealed answer stays revealed.
-        wbShownQuestion = proxyPQuestion.Visible
-        wbShownAnswer = proxyWBQuestion.Visible
+        pShownQuestion = proxyPQuestion.Visible
+        wbShownQuestion = proxyWBQuestion.Visible
         pShownAnswer = proxyPAnswer.Visible
-        pShownQuestion = proxyWBAnswer.Visible
+        wbShownAnswer = proxyWBAnswer.Visible
 
         lShownAnswer = proxyLAnswer.Visible
-        tlAnwserText = proxyLAnswer.Text
+        lAnswerText = proxyLAnswer.Text
         ' The flipped setting is written to the config file only when closing is confirmed.
         StateManager.PrepareState.TestOpt.isUpturned = Not StateManager.PrepareState.TestOpt.isUpturned
         InitCardView()
-        proxyPQuestion.Visible = wbShownQuestion
-        proxyWBQuestion.Visible = wbShownAnswer
+        proxyPQuestion.Visible = pShownQuestion
+        proxyWBQuestion.Visible = wbShownQuestion
         proxyPAnswer.Visible = pShownAnswer
-        proxyWBAnswer.Visible = pShownQuestion
+        proxyWBAnswer.Visible = wbShownAnswer
 
         proxyLAnswer.Visible = lShownAnswer
-        proxyLAnswer.Text = tlAnwserText
+        proxyLAnswer.Text = lAnswerText
     End Sub
 
     Private Sub TestForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -225,46 +225,44 @@ Public Class TestForm
     End Sub
     Private Sub ParseAndPrepare()
         Dim q = curQuestion
-        Dim sa, ema As String
+        Dim part, choice As String
         If q.QuestionText.IndexOf("<!--MULTIPLECHOICE-->") <> -1 Then
 
             ' The split is on every single '$' character, so a run of them yields empty parts,
             ' which the length check skips.
-            Dim aa = q.QuestionText.Trim().Split("$$$$$".ToCharArray())
-            Dim corr As String = ""
-            Dim correspondingText As String = ""
-            Dim choiceIndex As Integer = -1
-            Dim chs As New List(Of String)
-            For Each a In aa
-                sa = a
-                sa = sa.Trim()
-                If sa.Length > 0 Then
+            Dim parts = q.QuestionText.Trim().Split("$$$$$".ToCharArray())
+            Dim partKind As String = ""
+            Dim correctLetter As String = ""
+            Dim choices As New List(Of String)
+            For Each a In parts
+                part = a.Trim()
+                If part.Length > 0 Then
                     ' The first character marks the part. '<' parts, such as the marker comment,
                     ' are skipped, '?' holds the question text, '!' holds the letter of the right
                     ' choice, and anything else is a choice whose first character is its letter.
-                    corr = sa.Substring(0, 1)
-                    Select Case corr
+                    partKind = part.Substring(0, 1)
+                    Select Case partKind
                         Case "<"
                             Continue For
                         Case "?"
                             ' This overwrites the shared question object. Once a '?' part exists,
                             ' the new text lacks the marker, so later visits skip the parse.
-                            q.QuestionText = sa.Substring(1)
+                            q.QuestionText = part.Substring(1)
                         Case "!"
-                            correspondingText = sa.Substring(1).ToUpper()
+                            correctLetter = part.Substring(1).ToUpper()
                         Case Else
-                            chs.Add(sa)
+                            choices.Add(part)
 
                     End Select
                 End If
 
 
             Next
-            For Each ema In chs
+            For Each choice In choices
                 ' If several choices share the letter, the last one wins. If none matches,
                 ' Explaination keeps its old value.
-                If ema.Substring(0, 1).ToUpper = correspondingText Then
-                    q.Explaination = ema.Substring(1)
+                If choice.Substring(0, 1).ToUpper = correctLetter Then
+                    q.Explaination = choice.Substring(1)
                 End If
 
             Next
@@ -447,7 +445,7 @@ Public Class TestForm
         End If
 
     End Sub
-    Private Sub b3_Image_Click(sender As Object, e As System.EventArgs) Handles b3_AB.Click
+    Private Sub b3_AB_Click(sender As Object, e As System.EventArgs) Handles b3_AB.Click
         UpturnCardView()
 
     End Sub
